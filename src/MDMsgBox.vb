@@ -151,7 +151,7 @@ Public Class frmMsgDialog
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-
+        System.Diagnostics.Process.Start(SafeBSlashPathEndString(Application.StartupPath) & m_Helptopic)
     End Sub
 End Class
 Module WinPstCommon

@@ -162,13 +162,15 @@ Public Class frmInstall31
             Dim sGuidArray(), sSaveArray() As String
 
             ' Opening with write access needs administrator rights; when the key is missing
-            ' OpenSubKey returns Nothing and no entry is filled.
+            ' OpenSubKey returns Nothing, no entry is filled and nothing is closed.
             regkey = Registry.LocalMachine.OpenSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Installer\\UserData\\S-1-5-18\\Components", True)
             If Not (Nothing Is regkey) Then
                 sGuidArray = regkey.GetSubKeyNames
                 For Each item As String In sGuidArray
                     For ndx = 0 To UBound(resources)
-                        If item = resources(ndx).rscomponentGUID Then
+                        ' Key names are case-insensitive; not every registry keeps the case they
+                        ' were written in.
+                        If String.Equals(item, resources(ndx).rscomponentGUID, StringComparison.OrdinalIgnoreCase) Then
                             'success
                             bWinPst30Found = True
 
@@ -194,8 +196,8 @@ Public Class frmInstall31
                         End If
                     Next ndx
                 Next item
+                regkey.Close()
             End If
-            regkey.Close()
 
             WriteToLogFile("D> bWinPst30Found: " & bWinPst30Found.ToString, 2)
 
