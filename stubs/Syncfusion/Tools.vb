@@ -13,24 +13,13 @@ Namespace Syncfusion.Windows.Forms.Tools
     Public Class GradientLabel
         Inherits Label
 
-        Private m_Background As BrushInfo
-
         Public Property BorderSides As Border3DSide = Border3DSide.All
         Public Shadows Property BorderStyle As Border3DStyle = Border3DStyle.Flat
-
         Public Property BackgroundColor As BrushInfo
-            Get
-                Return m_Background
-            End Get
-            Set(ByVal value As BrushInfo)
-                m_Background = value
-                Invalidate()
-            End Set
-        End Property
 
         Protected Overrides Sub OnPaintBackground(ByVal e As PaintEventArgs)
             MyBase.OnPaintBackground(e)
-            If m_Background IsNot Nothing Then m_Background.Paint(e.Graphics, ClientRectangle)
+            If BackgroundColor IsNot Nothing Then BackgroundColor.Paint(e.Graphics, ClientRectangle)
             ControlPaint.DrawBorder3D(e.Graphics, ClientRectangle, BorderStyle, BorderSides)
         End Sub
     End Class
@@ -39,23 +28,12 @@ Namespace Syncfusion.Windows.Forms.Tools
         Inherits Panel
         Implements ISupportInitialize
 
-        Private m_Background As BrushInfo
-
         Public Property BorderColor As Color
-
         Public Property BackgroundColor As BrushInfo
-            Get
-                Return m_Background
-            End Get
-            Set(ByVal value As BrushInfo)
-                m_Background = value
-                Invalidate()
-            End Set
-        End Property
 
         Protected Overrides Sub OnPaintBackground(ByVal e As PaintEventArgs)
             MyBase.OnPaintBackground(e)
-            If m_Background IsNot Nothing Then m_Background.Paint(e.Graphics, ClientRectangle)
+            If BackgroundColor IsNot Nothing Then BackgroundColor.Paint(e.Graphics, ClientRectangle)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
