@@ -109,7 +109,7 @@ Public Class frmMsgDialog
                 Me.DialogResult = DialogResult.Cancel
             Case MDMsgBoxStyleEnum.MsgRetryCancel
                 Me.DialogResult = DialogResult.Cancel
-            Case MDMsgBoxStyleEnum.MsgYesNo
+            Case MDMsgBoxStyleEnum.MsgYesNo, MDMsgBoxStyleEnum.MsgSaveDiscard, MDMsgBoxStyleEnum.MsgSaveDiscardContinue
                 Me.DialogResult = DialogResult.No
         End Select
         Me.Hide()
@@ -121,8 +121,10 @@ Public Class frmMsgDialog
                 Me.DialogResult = DialogResult.OK
             Case MDMsgBoxStyleEnum.MsgRetryCancel
                 Me.DialogResult = DialogResult.Retry
-            Case MDMsgBoxStyleEnum.MsgYesNo
+            Case MDMsgBoxStyleEnum.MsgYesNo, MDMsgBoxStyleEnum.MsgSaveDiscard, MDMsgBoxStyleEnum.MsgSaveDiscardContinue
                 Me.DialogResult = DialogResult.Yes
+            Case MDMsgBoxStyleEnum.MsgDiscardContinue, MDMsgBoxStyleEnum.MsgDiscardContinue2
+                Me.DialogResult = DialogResult.No
         End Select
         Me.Hide()
     End Sub
@@ -221,13 +223,15 @@ Module WinPstCommon
                     Throw New ApplicationException("Missing key name while calling WinPstCommon+ReadConfigSetting")
                 End If
             End If
-            ' A key that is absent from the config file returns Nothing without throwing, whatever
-            ' the flag says.
+            ' A key that is absent from the config file returns Nothing, or throws with the flag set.
             KeyValue = configurationAppSettings.Get(KeyName)
+            If KeyValue Is Nothing AndAlso ThrowExceptionIfMissing = True Then
+                Throw New ApplicationException("Missing key:" & KeyName & " in config file.")
+            End If
             Return KeyValue
         Catch ex As Exception
             If ThrowExceptionIfMissing = True Then
-                If KeyValue.Trim = "" Then
+                If Trim(KeyValue) = "" Then
                     Throw New ApplicationException("Missing key value:" & KeyName & " in config file.", ex)
                 End If
             End If

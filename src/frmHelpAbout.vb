@@ -75,14 +75,14 @@ Public Class frmHelpAbout
             ' The labels and title bar are only changed when a name was read. Otherwise they keep
             ' their designer values.
             If .Name.Length > 0 Then
-                ' An empty product name falls back to the assembly name in the title bar.
-                If .Product.Length > 0 Then
+                ' An empty or missing product name falls back to the assembly name in the title bar.
+                If Len(.Product) > 0 Then
                     Me.TitleBarText = "About " & .Product
                 Else
                     Me.TitleBarText = "About " & .Name
                 End If
-                ' An empty title falls back to the assembly name in the header label.
-                If .Title.Length > 0 Then
+                ' An empty or missing title falls back to the assembly name in the header label.
+                If Len(.Title) > 0 Then
                     Me.ApplicationInfo = .Title
                 Else
                     Me.ApplicationInfo = .Name
@@ -115,7 +115,7 @@ Public Class frmHelpAbout
         Dim AssyTitleAttr As AssemblyTitleAttribute
         Dim AssyTrademarkAttr As AssemblyTrademarkAttribute
         Dim AttrIndex As Integer
-        Dim AsmData As AssemblyAttributes
+        Dim AsmData As New AssemblyAttributes
 
         Try
             'Reset the structure with each call, if there is an error caught
@@ -178,7 +178,7 @@ Public Class frmHelpAbout
 
         Catch Ex As Exception
             AsmData.Name = ""
-            Return Nothing
+            Return AsmData
         End Try
 
     End Function
@@ -204,6 +204,7 @@ Public Class frmHelpAbout
             ' Takes the reference within the key, and assigns its value to 
             ' the 'KeyVal' string.
             KeyVal = regKey.GetValue(SubKeyRef, String.Empty)
+            regKey.Close()
         Catch Ex As System.Exception
             Console.WriteLine("GetKeyValue - Error: " & Ex.Message.ToString)
         End Try
@@ -379,7 +380,7 @@ Public Class frmHelpAbout
             End If
 
         Catch Ex As Exception
-            Throw Ex
+            Throw
         End Try
 
     End Sub

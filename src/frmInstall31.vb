@@ -161,9 +161,9 @@ Public Class frmInstall31
             Dim regkey As RegistryKey
             Dim sGuidArray(), sSaveArray() As String
 
-            ' Opening with write access needs administrator rights; when the key is missing
-            ' OpenSubKey returns Nothing, no entry is filled and nothing is closed.
-            regkey = Registry.LocalMachine.OpenSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Installer\\UserData\\S-1-5-18\\Components", True)
+            ' The key is only read; when it is missing OpenSubKey returns Nothing, no entry is
+            ' filled and nothing is closed.
+            regkey = Registry.LocalMachine.OpenSubKey("SOFTWARE\\Microsoft\\Windows\\CurrentVersion\\Installer\\UserData\\S-1-5-18\\Components")
             If Not (Nothing Is regkey) Then
                 sGuidArray = regkey.GetSubKeyNames
                 For Each item As String In sGuidArray
@@ -189,6 +189,7 @@ Public Class frmInstall31
                                     ' read is kept.
                                     resources(ndx).rscomponentValue = sValue
                                 Next ndz
+                                regsubkey.Close()
                             End If
                             ' Each GUID belongs to one entry, so the search stops at the first
                             ' match and moves on to the next subkey.
@@ -338,6 +339,8 @@ Public Class frmInstall31
 
                 End Select
             Next ndx
+            rk.Close()
+            rk2.Close()
 
             Return sOutMsg
 
@@ -660,7 +663,6 @@ Public Class frmInstall31
 
         Catch ex As Exception
             dlgResult = MDMsgBox(ex.ToString, "mnuAbout_Click", MDMsgBoxStyleEnum.Msg, "", "", False)
-            Throw ex
 
         End Try
 
@@ -677,7 +679,6 @@ Public Class frmInstall31
 
         Catch ex As Exception
             dlgResult = MDMsgBox(ex.ToString, "btnHelp_Click", MDMsgBoxStyleEnum.Msg, "", "", False)
-            Throw ex
 
         End Try
 

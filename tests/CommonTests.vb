@@ -27,7 +27,8 @@ Public Class CommonTests
     <Fact>
     Public Sub ReadConfigSetting_ReadsTheConfigFile()
         Assert.Equal("WebHelp", ReadConfigSetting("HelpFolder"))
-        Assert.Null(ReadConfigSetting("Missing", True))
+        Assert.Null(ReadConfigSetting("Missing"))
+        Assert.Throws(Of ApplicationException)(Function() ReadConfigSetting("Missing", True))
         Assert.Throws(Of ApplicationException)(Function() ReadConfigSetting("", True))
     End Sub
 

@@ -1,3 +1,5 @@
+Imports System.Reflection
+Imports System.Reflection.Emit
 Imports Microsoft.Win32
 
 ''' <summary>
@@ -12,6 +14,9 @@ Public Class DialogTests
     <InlineData(MDMsgBoxStyleEnum.MsgRetryCancel, "WebHelp\WIN-PSTHelp.htm", "btnOk", "&Cancel|&Help|&Retry", DialogResult.Retry)>
     <InlineData(MDMsgBoxStyleEnum.MsgRetryCancel, "", "btnCancel", "&Cancel|&Retry", DialogResult.Cancel)>
     <InlineData(MDMsgBoxStyleEnum.MsgDiscardContinue, "", "btnContinue", "&Discard Changes|C&ontinue", DialogResult.Cancel)>
+    <InlineData(MDMsgBoxStyleEnum.MsgSaveDiscard, "", "btnOk", "&Discard Changes|&Save Changes", DialogResult.Yes)>
+    <InlineData(MDMsgBoxStyleEnum.MsgSaveDiscardContinue, "", "btnCancel", "&Discard Changes|&Save Changes|C&ontinue", DialogResult.No)>
+    <InlineData(MDMsgBoxStyleEnum.MsgDiscardContinue2, "", "btnOk", "&Discard Changes && Exit|C&ontinue", DialogResult.No)>
     Public Sub MDMsgBox_ShowsTheStyleButtonsAndReturnsTheClickedResult(ByVal style As MDMsgBoxStyleEnum, ByVal helpTopic As String, ByVal button As String, ByVal buttons As String, ByVal expected As DialogResult)
         Using answer As New DialogAnswer(button)
             Dim result As DialogResult = MDMsgBox("Line one" & vbCrLf & "line two", "The title", style, helpTopic)
@@ -48,6 +53,34 @@ Public Class DialogTests
                 about.btnClose.PerformClick()
                 Assert.True(about.IsDisposed)
             End Sub)
+    End Sub
+
+    Public Shared Sub ShowAboutFromPlainCaller()
+        Using about As New frmHelpAbout
+            about.Show()
+            Console.Write(about.Text & "|" & about.lblApplicationInfo.Text & "|" & about.lblVersionInfo.Text)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' An entry program built without product or title attributes, run as a process of its own: the
+    ''' About dialog falls back to its name.
+    ''' </summary>
+    <Fact>
+    Public Sub About_EntryAssemblyWithoutProductOrTitle_ShowsItsName()
+        Dim caller As AssemblyBuilder = AppDomain.CurrentDomain.DefineDynamicAssembly(New AssemblyName("PlainCaller"), AssemblyBuilderAccess.Save, Application.StartupPath)
+        Dim callerType As TypeBuilder = caller.DefineDynamicModule("PlainCaller", "PlainCaller.exe").DefineType("Caller")
+        Dim main As MethodBuilder = callerType.DefineMethod("Main", MethodAttributes.Public Or MethodAttributes.Static)
+        Dim il As ILGenerator = main.GetILGenerator()
+        il.EmitCall(OpCodes.Call, GetType(DialogTests).GetMethod("ShowAboutFromPlainCaller"), Nothing)
+        il.Emit(OpCodes.Ret)
+        callerType.CreateType()
+        caller.SetEntryPoint(main)
+        caller.Save("PlainCaller.exe")
+
+        Using run As Process = Process.Start(New ProcessStartInfo("mono", "PlainCaller.exe") With {.WorkingDirectory = Application.StartupPath, .UseShellExecute = False, .RedirectStandardOutput = True})
+            Assert.Equal("About PlainCaller|PlainCaller|Version 0.0.0.0", run.StandardOutput.ReadToEnd())
+        End Using
     End Sub
 
     <Fact>

@@ -145,11 +145,13 @@ Public Class InstallTests
         Assert.True(File.Exists(sStartup & "WebHelp\WIN-PSTHelp.htm"))
         Assert.True(File.Exists(sStartup & "WebHelp\Introduction\About_WIN-PST.htm"))
 
-        ' Mono cannot hand a document to a browser, so opening the page fails here.
-        Assert.ThrowsAny(Of Exception)(Sub() m_Form.mnuInstallation.PerformClick())
+        ' Mono cannot hand a document to a browser, so opening the page fails here; the error box
+        ' is shown and the installer stays open.
+        m_Form.mnuInstallation.PerformClick()
         Assert.Equal("btnHelp_Click", m_Answer.Title)
-        Assert.ThrowsAny(Of Exception)(Sub() m_Form.mnuAbout.PerformClick())
+        m_Form.mnuAbout.PerformClick()
         Assert.Equal("mnuAbout_Click", m_Answer.Title)
+        Assert.True(m_Form.Visible)
     End Sub
 
 End Class
