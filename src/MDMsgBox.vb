@@ -171,7 +171,7 @@ Module WinPstCommon
             If sFilename.Length > 0 Then
                 ' Only the file name is trimmed. For example, "C:\Data" and " a.xml " give
                 ' "C:\Data\a.xml".
-                sFullpath = SafeBSlashPathEndString(sPath) & sFilename.Trim.ToString
+                sFullpath = SafeBSlashPathEndString(sPath) & sFilename.Trim
             Else
                 sFullpath = sPath
             End If
@@ -198,7 +198,7 @@ Module WinPstCommon
         Try
             Dim sFullpath As String
             If sFilename.Length > 0 Then
-                sFullpath = SafeBSlashPathEndString(sPath) & sFilename.Trim.ToString
+                sFullpath = SafeBSlashPathEndString(sPath) & sFilename.Trim
             Else
                 sFullpath = sPath
             End If
@@ -245,7 +245,7 @@ Module WinPstCommon
     Public Function SafeBSlashPathEndString(ByVal strValue As String) As String
         Try
             If Not strValue.EndsWith("\") Then
-                Return strValue.ToString & "\"
+                Return strValue & "\"
             Else
                 Return strValue
             End If
@@ -259,7 +259,7 @@ Module WinPstCommon
     Public Function SafeFSlashPathEndString(ByVal strValue As String) As String
         Try
             If Not strValue.EndsWith("/") Then
-                Return strValue.ToString & "/"
+                Return strValue & "/"
             Else
                 Return strValue
             End If
@@ -309,7 +309,7 @@ Module WinPstCommon
         Try
             Dim sFullpath As String
             If sFilename.Length > 0 Then
-                sFullpath = SafeBSlashPathEndString(sPath) & sFilename.Trim.ToString
+                sFullpath = SafeBSlashPathEndString(sPath) & sFilename.Trim
             Else
                 sFullpath = sPath
             End If
@@ -319,10 +319,10 @@ Module WinPstCommon
                 If sDatetype = "C" Then
                     ' The result is Name~Length~Time~Directory, for example
                     ' "a.xml~2048~<time>~C:\Data". The time uses the current culture's format.
-                    Return oInfo.Name.Trim.ToString & "~" & oInfo.Length.ToString & "~" & oInfo.CreationTime.ToString & _
+                    Return oInfo.Name.Trim & "~" & oInfo.Length.ToString & "~" & oInfo.CreationTime.ToString & _
                     "~" & Path.GetDirectoryName(sFullpath)
                 Else
-                    Return oInfo.Name.Trim.ToString & "~" & oInfo.Length.ToString & "~" & oInfo.LastWriteTime.ToString & _
+                    Return oInfo.Name.Trim & "~" & oInfo.Length.ToString & "~" & oInfo.LastWriteTime.ToString & _
                     "~" & Path.GetDirectoryName(sFullpath)
                 End If
             Else
@@ -375,7 +375,7 @@ Module WinPstCommon
                 ' characters are passed on as they are, so any markup in the text is still
                 ' rendered.
                 Message = Message.Replace(ControlChars.CrLf, "<br>")
-                mBox.htmMsg.LoadFromString("<b>" & Message.ToString & "</b>")
+                mBox.htmMsg.LoadFromString("<b>" & Message & "</b>")
             End If
             mBox.lblTitle.Text = Title
             ' HelpTopic is assigned before DialogStyle so that the style setter can see it and

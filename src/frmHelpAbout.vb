@@ -206,7 +206,7 @@ Public Class frmHelpAbout
             KeyVal = regKey.GetValue(SubKeyRef, String.Empty)
             regKey.Close()
         Catch Ex As System.Exception
-            Console.WriteLine("GetKeyValue - Error: " & Ex.Message.ToString)
+            Console.WriteLine("GetKeyValue - Error: " & Ex.Message)
         End Try
 
         'If a value has been found, return true.

@@ -174,8 +174,8 @@ Public Class frmInstall31
                             'success
                             bWinPst30Found = True
 
-                            sID = item.ToString()
-                            WriteToLogFile("D> Key found: " & sID.ToString, 2)
+                            sID = item
+                            WriteToLogFile("D> Key found: " & sID, 2)
 
                             Dim regsubkey As RegistryKey
                             regsubkey = regkey.OpenSubKey(sID)
@@ -265,7 +265,7 @@ Public Class frmInstall31
                                 ' For example, data.mdb becomes save31-data.mdb in the same
                                 ' folder.
                                 sNewFile = sSavePrefix & sOldFile
-                                sNewPath = SafeBSlashPathEndString(sDir) & sNewFile.ToString
+                                sNewPath = SafeBSlashPathEndString(sDir) & sNewFile
 
                                 WriteToLogFile("D> rename from: " & sFile & " to: " & sNewPath, 1)
                                 ' File.Move throws when the target name already exists, so a
@@ -322,8 +322,8 @@ Public Class frmInstall31
                     Case resourceTypes.Product
                         ' Value names are the trimmed labels, for example "Installation
                         ' location:".
-                        rk.SetValue(resources(ndx).rsIdent.Trim.ToString, sFile.Trim.ToString)
-                        WriteToLogFile("D> Product key: " & resources(ndx).rsIdent.Trim.ToString & " - " & sFile.Trim.ToString, 1)
+                        rk.SetValue(resources(ndx).rsIdent.Trim, sFile.Trim)
+                        WriteToLogFile("D> Product key: " & resources(ndx).rsIdent.Trim & " - " & sFile.Trim, 1)
 
                     Case resourceTypes.Exe
 
@@ -333,9 +333,9 @@ Public Class frmInstall31
                         ' This must build the same name as doSavFiles, so the stored value points
                         ' at the renamed file and not at the old name.
                         sNewFile = sSavePrefix & sOldFile
-                        sNewPath = SafeBSlashPathEndString(sDir) & sNewFile.ToString
-                        rk.SetValue(resources(ndx).rsIdent.Trim.ToString, sNewPath.Trim.ToString)
-                        WriteToLogFile("D> Else key: " & resources(ndx).rsIdent.Trim.ToString & " - " & sNewPath.Trim.ToString, 1)
+                        sNewPath = SafeBSlashPathEndString(sDir) & sNewFile
+                        rk.SetValue(resources(ndx).rsIdent.Trim, sNewPath.Trim)
+                        WriteToLogFile("D> Else key: " & resources(ndx).rsIdent.Trim & " - " & sNewPath.Trim, 1)
 
                 End Select
             Next ndx
@@ -377,9 +377,9 @@ Public Class frmInstall31
                             bWinPstVersion30Found = True
                         Else
                             sString = "WIN-PST version " & fvi.FileMajorPart.ToString & "." & fvi.FileMinorPart.ToString & " installed at:<br>"
-                            sString = sString & sFile.ToString
+                            sString = sString & sFile
                             bWinPstVersion30Found = False
-                            Return sString.ToString
+                            Return sString
                         End If
                 End Select
             Next ndx
@@ -415,7 +415,7 @@ Public Class frmInstall31
                         ' htmMsg renders HTML, so plain line breaks in the error text would be
                         ' lost.
                         sString = sString.Replace(vbNewLine, "<br>")
-                        htmMsg.LoadFromString(sString.ToString)
+                        htmMsg.LoadFromString(sString)
                         stbStatus.Text = "Unable to search registry."
                         stbStatus.BackColor = Color.Yellow
                         Exit Sub
@@ -430,7 +430,7 @@ Public Class frmInstall31
                         If sString <> "OK" Then
                             With strMsg
                                 .Append("<p align=""center"">")
-                                .Append(sString.ToString)
+                                .Append(sString)
                                 .Append("<br><br>")
                                 .Append("<b>Unable to proceed.</b>")
                                 .Append("</p>")
@@ -469,7 +469,7 @@ Public Class frmInstall31
                                         With strMsg
                                             .Append("<tr>")
                                             .Append("<td align=""right""><font size=""-1"">" & resources(ndx).rsIdent & "</font></td>")
-                                            .Append("<td><font size=""-1"">" & sDetail.ToString & "</font></td>")
+                                            .Append("<td><font size=""-1"">" & sDetail & "</font></td>")
                                             .Append("</tr>")
                                         End With
 
@@ -612,7 +612,7 @@ Public Class frmInstall31
                     End If
                     ' One file per day in a Log folder beside the program, named by the yyMMdd
                     ' date followed by DebugLog.txt.
-                    sFileName = sFileName.ToString & "\" & String.Format("{0:yyMMdd}", Now) & "DebugLog.txt"
+                    sFileName = sFileName & "\" & String.Format("{0:yyMMdd}", Now) & "DebugLog.txt"
 
                     If System.IO.File.Exists(sFileName) = True Then
                         bFileExist = True
@@ -627,11 +627,11 @@ Public Class frmInstall31
                         ncount = nDebuglevel * 2
                     End If
                     sBuildmsg = New String("-"c, ncount) & Message
-                    sOutmsg = today.ToShortDateString.ToString & " " & today.ToShortTimeString.ToString & " " & sBuildmsg
+                    sOutmsg = today.ToShortDateString & " " & today.ToShortTimeString & " " & sBuildmsg
 
                     ' Appends when today's file exists, otherwise creates it.
                     file = New StreamWriter(sFileName, bFileExist)
-                    file.WriteLine(sOutmsg.ToString)
+                    file.WriteLine(sOutmsg)
                     file.Flush()
                     file.Close()
                 End If
